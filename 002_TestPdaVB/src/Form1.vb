@@ -152,9 +152,9 @@ Public Class Form1
     ''' </summary>
     Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged
         If RadioButton1.Checked Then
-            dt.Gender = DTtts.MALE_FEMALE.MALE_VOICE
+            dt.Gender = DTtts.MALE_FEMALE.男声
         Else
-            dt.Gender = DTtts.MALE_FEMALE.FEMALE_VOICE
+            dt.Gender = DTtts.MALE_FEMALE.女声
         End If
     End Sub
 
@@ -222,7 +222,7 @@ Public Class Form1
     ''' Must stay declared above dt. VB runs field initializers in declaration order, so dt's
     ''' initializer reads this value; declared below it, the value would still be Nothing.
     ''' </summary>
-    Private fullAppName As String = System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase()
+    Private fullAppName As String = System.Reflection.Assembly.GetExecutingAssembly().Location
 
     ''' <summary>
     ''' WithEvents is what lets the Handles dt.BookMarkDone and dt.SpeakDone clauses bind. The field
