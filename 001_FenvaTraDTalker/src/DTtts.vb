@@ -41,20 +41,21 @@ Public Class DTtts
 
 
     '関数の宣言部
-    Private Declare Sub SetDictPath Lib "DTalker.dll" (ByVal path As String)
+    '文字列はLPStrで渡します(Declareの既定のVBByRefStrでは、Monoが日本語の文字列を書き戻せません)
+    Private Declare Sub SetDictPath Lib "DTalker.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal path As String)
     Private Declare Sub GetDictPath Lib "DTalker.dll" (ByVal path As System.Text.StringBuilder)
-    Private Declare Sub SetVC2DictPath Lib "DTalker.dll" (ByVal path As String)
+    Private Declare Sub SetVC2DictPath Lib "DTalker.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal path As String)
 
     Private Declare Function OpenDTalker Lib "DTalker.dll" () As Boolean
     Private Declare Sub CloseDTalker Lib "DTalker.dll" ()
     Private Declare Sub KigouDictEnable Lib "DTalker.dll" (ByVal bv As Boolean)
-    Private Declare Function ConvertPhoneme Lib "DTalker.dll" (ByVal spData As String) As IntPtr
+    Private Declare Function ConvertPhoneme Lib "DTalker.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal spData As String) As IntPtr
     ''' <summary>
     ''' Imported under another name because the class has its own public Speak, which would
     ''' clash with the entry point's name.
     ''' </summary>
-    Private Declare Function SpeakAlias Lib "DTalker.dll" Alias "Speak" (ByVal spData As String) As Integer
-    Private Declare Function SpeakPhoneme Lib "DTalker.dll" (ByVal spData As String) As Integer
+    Private Declare Function SpeakAlias Lib "DTalker.dll" Alias "Speak" (<MarshalAs(UnmanagedType.LPStr)> ByVal spData As String) As Integer
+    Private Declare Function SpeakPhoneme Lib "DTalker.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal spData As String) As Integer
     Private Declare Function SpeakEx Lib "DTalker.dll" (ByVal spData As String) As Integer
 
     Private Declare Function SpeedSet Lib "DTalker.dll" (ByVal value As Integer, ByVal sync As Integer) As Integer
@@ -72,25 +73,25 @@ Public Class DTtts
     Private Declare Function AudioBusy Lib "DTalker.dll" () As Integer
     Private Declare Function GetAudioVol Lib "DTalker.dll" () As UInteger
     Private Declare Sub SetAudioVol Lib "DTalker.dll" (ByVal value As UInteger)
-    Private Declare Function AudioPlayFile Lib "DTalker.dll" (ByVal fileName As String) As Integer
+    Private Declare Function AudioPlayFile Lib "DTalker.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal fileName As String) As Integer
     Private Declare Sub WaitForAudioComplete Lib "DTalker.dll" ()
 
     '単語登録用
-    Private Declare Function RegistWord Lib "DTalker.dll" (ByVal strKanji As String, ByVal strYomi As String) As Integer
-    Private Declare Function DeleteWord Lib "DTalker.dll" (ByVal strKanji As String, ByVal strYomi As String) As Integer
+    Private Declare Function RegistWord Lib "DTalker.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strKanji As String, <MarshalAs(UnmanagedType.LPStr)> ByVal strYomi As String) As Integer
+    Private Declare Function DeleteWord Lib "DTalker.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strKanji As String, <MarshalAs(UnmanagedType.LPStr)> ByVal strYomi As String) As Integer
     Private Declare Function GetWordList Lib "DTalker.dll" (ByVal strKanji As System.Text.StringBuilder, ByVal No As Integer) As Integer
-    Private Declare Function WordToPron Lib "DTalker.dll" (ByVal strKanji As String, ByVal no As System.Text.StringBuilder) As Integer
-    Private Declare Function SpeakSyosaiA_One Lib "DTalker.dll" (ByVal kanji As String) As Integer
-    Private Declare Function SpeakSyosaiB Lib "DTalker.dll" (ByVal kanji As String) As Integer
-    Private Declare Function Speak_One Lib "DTalker.dll" (ByVal kanji As String) As Integer
+    Private Declare Function WordToPron Lib "DTalker.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal strKanji As String, ByVal no As System.Text.StringBuilder) As Integer
+    Private Declare Function SpeakSyosaiA_One Lib "DTalker.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal kanji As String) As Integer
+    Private Declare Function SpeakSyosaiB Lib "DTalker.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal kanji As String) As Integer
+    Private Declare Function Speak_One Lib "DTalker.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal kanji As String) As Integer
     Private Declare Sub SetWarpMode Lib "DTalker.dll" (ByVal n As Integer)
     Private Declare Sub SetBookMarkReportWnd Lib "DTalker.dll" (ByVal hWnd As IntPtr, ByVal n As Integer)
 
-    Private Declare Sub SetBookMark Lib "DTalker.dll" (ByVal value As String)
+    Private Declare Sub SetBookMark Lib "DTalker.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal value As String)
     Private Declare Sub FreeMem Lib "DTalker.dll" (ByVal value As IntPtr)
     Private Declare Sub SetMute Lib "DTalker.dll" (ByVal n As Integer)
 
-    Private Declare Sub ChangeAccentPos Lib "DTalker.dll" (ByVal spData As String, ByVal spChanged As System.Text.StringBuilder)
+    Private Declare Sub ChangeAccentPos Lib "DTalker.dll" (<MarshalAs(UnmanagedType.LPStr)> ByVal spData As String, ByVal spChanged As System.Text.StringBuilder)
 
 
     Public Event SpeakDone()
