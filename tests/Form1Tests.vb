@@ -120,9 +120,7 @@ Public Class Form1Tests
     Private Function SpeakingTime() As Long
         Dim watch = Stopwatch.StartNew()
         Click(form, "Button2")
-        While dt.Busy()
-            Threading.Thread.Sleep(5)
-        End While
+        PumpUntil(Function() Not dt.Busy())
         Return watch.ElapsedMilliseconds
     End Function
 
