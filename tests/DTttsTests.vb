@@ -32,7 +32,7 @@ Public Class DTttsTests
         Assert.Equal("", dt.Convert("ご"))
         Assert.False(dt.Busy())
         Assert.Equal(0, dt.GetAudio())
-        Assert.Equal(0, dt.Regist_Word("語", "ゴ"))
+        Assert.Equal(-1, dt.Regist_Word("語", "ゴ"))
         Assert.Equal("", dt.DictPath)
 
         Dim reading As String = Nothing

@@ -633,8 +633,8 @@ Public Class DTtts
     Public Function Regist_Word(ByVal strKanji As String, ByVal strYomi As String) As Integer
         '辞書パス設定
         If Not openTTS() Then
-            ' Returns 0 without registering anything if the engine cannot be opened.
-            Return 0
+            ' Returns -1 without registering anything if the engine cannot be opened.
+            Return -1
         End If
 
         Dim l_Ret As Integer
@@ -650,7 +650,7 @@ Public Class DTtts
     Public Function Delete_Word(ByVal strKanji As String, ByVal strYomi As String) As Integer
         '辞書パス設定
         If Not openTTS() Then
-            Return 0
+            Return -1
         End If
         Dim l_Ret As Integer
         l_Ret = DeleteWord(strKanji, strYomi)
@@ -665,9 +665,9 @@ Public Class DTtts
     Public Function Get_WordList(ByRef strKanji As String, ByVal No As Integer) As Integer
         '辞書パス設定
         If Not openTTS() Then
-            ' When the engine cannot open this returns 0, the value that otherwise means
-            ' success, and strKanji keeps the caller's value.
-            Return 0
+            ' When the engine cannot open this returns -1, so callers such as
+            ' FormUserDict.GetSet stop reading, and strKanji keeps the caller's value.
+            Return -1
         End If
 
         Dim strTemp As New System.Text.StringBuilder("", 256)
