@@ -508,6 +508,7 @@ Public Class DTtts
             '何もしない
         End If
 
+        dialog.Dispose()
         dialog = Nothing
     End Sub
 
