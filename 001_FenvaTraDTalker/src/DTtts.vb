@@ -774,9 +774,7 @@ Friend Class DTttsWndProc
         ' LParam points to the bookmark text as a Unicode string. It is copied here and the
         ' event is raised on the window's thread.
         If m.Msg = varWM_USER Then
-            Dim lParam As IntPtr
-            lParam = CType(m.LParam, IntPtr)
-            Dim strTemp As String = Runtime.InteropServices.Marshal.PtrToStringUni(lParam)
+            Dim strTemp As String = Runtime.InteropServices.Marshal.PtrToStringUni(m.LParam)
             bookmarkStr = strTemp
             RaiseEvent BookMarkDone(strTemp)
         End If
